@@ -1,0 +1,76 @@
+Public Class Form3
+
+    Public Shared destructive As Boolean
+    Public Shared title As Array
+    Public Shared link As Array
+    Public Shared description As Array
+    Public Shared pubdate As Array
+
+    Public Sub New()
+        MyBase.New()
+
+        'Cet appel est requis par le Concepteur Windows Form.
+        InitializeComponent()
+
+    End Sub
+
+    Private Sub Form3_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+
+        ListBox1.DataSource = title
+
+    End Sub
+
+    Private Sub ListBox1_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ListBox1.SelectedIndexChanged
+        Label1.Text = pubdate(ListBox1.SelectedIndex)
+        TextBox1.Text = description(ListBox1.SelectedIndex)
+        Dim a As String
+        a = link(ListBox1.SelectedIndex)
+        LinkLabel1.Text = link(ListBox1.SelectedIndex)
+        LinkLabel1.Links.Clear()
+        LinkLabel1.Links.Add(0, a.Length, a)
+
+    End Sub
+
+    Private Sub Form3_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles MyBase.Closing
+
+        If destructive = False Then
+
+            e.Cancel = True
+            Me.Hide()
+
+        End If
+
+    End Sub
+
+    Public Function reload()
+
+        ListBox1.DataSource = title
+        TextBox1.Text = ""
+        LinkLabel1.Text = ""
+
+    End Function
+
+    Private Sub LinkLabel1_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkLabel1.LinkClicked
+
+        Dim a As String
+
+        a = e.Link.LinkData
+
+        If a <> Nothing And (a.StartsWith("www") Or a.StartsWith("http://") Or a.StartsWith("https://")) Then
+
+            Process.Start(a)
+
+        Else
+
+            Dim b As MsgBoxResult
+
+            b = MsgBox("This link isn't recognized as an internet link. It is possible that it launch a harmful process. Are you sure you want to continue ?", MsgBoxStyle.YesNo Or MsgBoxStyle.Critical)
+
+            If b = MsgBoxResult.Yes Then
+
+                Process.Start(a)
+
+            End If
+        End If
+    End Sub
+End Class
