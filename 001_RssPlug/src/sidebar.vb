@@ -4,4 +4,4 @@ Imports System.Windows.Forms
 ''' <summary>
 ''' Callback signature that takes an item index and returns an untyped result.
 ''' </summary>
-Delegate Function delegateFonction2(ByVal index As Integer) As Object
+Public Delegate Function delegateFonction2(ByVal index As Integer) As Object
