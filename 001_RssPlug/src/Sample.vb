@@ -506,7 +506,7 @@ Partial Public Class Sample
         Dim i As Integer
         ' Settings are saved before the worker threads are aborted.
         saveXMLFile()
-        For i = 0 To nb_threads
+        For i = 0 To nb_threads - 1
             If Not table_threads(i) Is Nothing Then
                 table_threads(i).Abort()
             End If
