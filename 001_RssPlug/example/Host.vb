@@ -16,6 +16,7 @@ Module Host
             Return
         End If
         IO.Directory.CreateDirectory(args(0))
+        ' Spelled as Sample.RegistryRestore spells it: Mono caches a key's values under its spelling.
         Dim key As RegistryKey = Registry.LocalMachine.CreateSubKey("SOFTWARE\\Patchou\\MsgPlus2")
         key.SetValue("PluginDir", IO.Path.GetFullPath(args(0)))
         key.Close()
