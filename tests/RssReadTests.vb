@@ -52,4 +52,18 @@ Public Class RssReadTests
             End Sub)
     End Sub
 
+    <Fact>
+    Public Sub A_feed_that_cannot_be_read_or_has_no_items_brings_no_news()
+        WithPlugin(Function() Feed("news", "file:///feeds/news.xml", "30", "A1"),
+            Sub(plugin)
+                Dim missing As String = New Uri(IO.Path.Combine(Folder, "missing.xml")).AbsoluteUri
+                IO.File.WriteAllText(IO.Path.Combine(Folder, "page.xml"), "<html><body>not a feed</body></html>")
+                For Each url As String In {missing, New Uri(IO.Path.Combine(Folder, "page.xml")).AbsoluteUri, WriteFeed("empty")}
+                    Assert.Equal(0, Sample.rss_read(url, 0))
+                Next
+                Assert.Equal({"A1"}, Texts(infothread_class.historytitle(0)))
+                Assert.Equal(-1, Sample.index_to_show)
+            End Sub)
+    End Sub
+
 End Class

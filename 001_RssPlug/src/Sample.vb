@@ -189,8 +189,15 @@ Partial Public Class Sample
         Dim index_cmp As Integer
         Dim j As Integer
         Dim m As Integer
-        ff = Rss.RssFeed.Read(url)
-        cc = ff.Channels(0)
+        ' A feed that cannot be read, or has no item, has no news this pass: the watcher reads it
+        ' again after its delay.
+        Try
+            ff = Rss.RssFeed.Read(url)
+            cc = ff.Channels(0)
+        Catch
+            Return 0
+        End Try
+        If cc.Items.Count = 0 Then Return 0
         ' The slot index_cmp, not the thread index, addresses lastrss, the display arrays and the
         ' history lists.
         index_cmp = infothread_class.get_position(index)
