@@ -21,6 +21,8 @@ Public Class Form3
     End Sub
 
     Private Sub ListBox1_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ListBox1.SelectedIndexChanged
+        ' An empty history leaves no title selected.
+        If ListBox1.SelectedIndex = -1 Then Exit Sub
         Label1.Text = pubdate(ListBox1.SelectedIndex)
         TextBox1.Text = description(ListBox1.SelectedIndex)
         Dim a As String
@@ -56,7 +58,7 @@ Public Class Form3
 
         a = e.Link.LinkData
 
-        If a <> Nothing And (a.StartsWith("www") Or a.StartsWith("http://") Or a.StartsWith("https://")) Then
+        If a <> Nothing AndAlso (a.StartsWith("www") Or a.StartsWith("http://") Or a.StartsWith("https://")) Then
 
             Process.Start(a)
 
