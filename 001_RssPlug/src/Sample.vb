@@ -309,7 +309,7 @@ Partial Public Class Sample
         n2.SetAttribute("check_for_update", check_enabled)
         doc.AppendChild(n2)
         '-------------------------------------------------------- Write the Xml declaration
-        Dim dec As XmlDeclaration = doc.CreateXmlDeclaration("1.0", "ISO-8859-1", "yes")
+        Dim dec As XmlDeclaration = doc.CreateXmlDeclaration("1.0", "UTF-8", "yes")
         ' The declaration must precede the root element, so it is inserted before it.
         doc.InsertBefore(dec, doc.DocumentElement)
         '------------------------------------------------------------------------------------
