@@ -275,6 +275,7 @@ Partial Public Class Sample
         End If
         Dim val1 As String
         val1 = LM.GetValue("PluginDir", "notexist")
+        LM.Close()
         If (val1 = "notexist") Then
             Return ""
         End If
@@ -497,6 +498,7 @@ Partial Public Class Sample
         If BaseActionsKey Is Nothing Then
             BaseActionsKey = Registry.LocalMachine.CreateSubKey("SOFTWARE\\Prirador\\RssPlug")
         End If
+        BaseActionsKey.Close()
         configure_path = RegistryRestore()
         ' Loading continues with an empty path, in which case the file name becomes
         ' "\rssplug_configuration.xml".
