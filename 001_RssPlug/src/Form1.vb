@@ -51,6 +51,7 @@ Partial Public Class Form1
         addform.delaitoadd.Text = ListView1.Items(ListView1.SelectedItems.Item(0).Index).SubItems(2).Text
         addform.Button1.Text = "Modify"
         addform.ShowDialog()
+        addform.Dispose()
         If oktoadd Then
             ListView1.Items(ListView1.SelectedItems.Item(0).Index).SubItems(0).Text = nametoadd
             ListView1.Items(ListView1.SelectedItems.Item(0).Index).SubItems(1).Text = urltoadd
@@ -67,6 +68,7 @@ Partial Public Class Form1
         Dim addform As New Form2
         addform.Button1.Text = "Add"
         addform.ShowDialog()
+        addform.Dispose()
         If oktoadd Then
             ListView1.Items.Add(nametoadd)
             ListView1.Items(ListView1.Items.Count - 1).SubItems.Add(urltoadd)
@@ -87,6 +89,7 @@ Partial Public Class Form1
             addform.delaitoadd.Text = ListView1.Items(ListView1.SelectedItems.Item(0).Index).SubItems(2).Text
             addform.Button1.Text = "Modify"
             addform.ShowDialog()
+            addform.Dispose()
             If oktoadd Then
                 ListView1.Items(ListView1.SelectedItems.Item(0).Index).SubItems(0).Text = nametoadd
                 ListView1.Items(ListView1.SelectedItems.Item(0).Index).SubItems(1).Text = urltoadd
