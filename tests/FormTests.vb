@@ -65,6 +65,9 @@ Public Class FormTests
                                  debugShown = form.Button5.Visible
                                  AnswerForm2("tech", "file:///feeds/tech.xml", "20")
                                  form.Button3.PerformClick()
+                                 ' A dialog closed from its title bar hands on nothing.
+                                 Ui.Later(Sub() OpenForm(Of Form2)().Close())
+                                 form.Button3.PerformClick()
                                  form.ListView1.Items(0).Selected = True
                                  AnswerForm2("world", "file:///feeds/world.xml", "45")
                                  form.MenuItem1.PerformClick()

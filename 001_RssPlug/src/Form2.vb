@@ -5,6 +5,8 @@ Public Class Form2
 
         'Cet appel est requis par le Concepteur Windows Form.
         InitializeComponent()
+        ' A dialog closed from its title bar hands on nothing.
+        Form1.oktoadd = False
 
     End Sub
 
