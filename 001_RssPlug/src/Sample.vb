@@ -38,7 +38,7 @@ Partial Public Class Sample
     Public Shared infothread As New infothread_class()
     Public Shared rssreminding As Integer = 0
     Public Shared remindrss As String
-    Public Shared remindurl As String
+    Public Shared remindurl As String = ""
     Public Shared index_to_show As Integer = -1
     Public Shared configureform As New Form1
     Public Shared configedit As Boolean = False
