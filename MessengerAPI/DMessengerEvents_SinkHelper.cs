@@ -32,107 +32,107 @@ namespace MessengerAPI
         public DMessengerEvents_OnGroupAddedEventHandler m_OnGroupAddedDelegate;
         public int m_dwCookie;
 
-        public void OnUnreadEmailChange(MUAFOLDER a, int b, ref bool c)
+        public void OnUnreadEmailChange(MUAFOLDER mFolder, int cUnreadEmail, ref bool pBoolfEnableDefault)
         {
             if (this.m_OnUnreadEmailChangeDelegate != null)
             {
-                this.m_OnUnreadEmailChangeDelegate(a, b, ref c);
+                this.m_OnUnreadEmailChangeDelegate(mFolder, cUnreadEmail, ref pBoolfEnableDefault);
             }
         }
 
-        public void OnContactPhoneChange(int a, object b, MPHONE_TYPE c, string d)
+        public void OnContactPhoneChange(int hr, object pContact, MPHONE_TYPE PhoneType, string bstrNumber)
         {
             if (this.m_OnContactPhoneChangeDelegate != null)
             {
-                this.m_OnContactPhoneChangeDelegate(a, b, c, d);
+                this.m_OnContactPhoneChangeDelegate(hr, pContact, PhoneType, bstrNumber);
             }
         }
 
-        public void OnContactPagerChange(int a, object b, bool c)
+        public void OnContactPagerChange(int hr, object pContact, bool pBoolPage)
         {
             if (this.m_OnContactPagerChangeDelegate != null)
             {
-                this.m_OnContactPagerChangeDelegate(a, b, c);
+                this.m_OnContactPagerChangeDelegate(hr, pContact, pBoolPage);
             }
         }
 
-        public void OnContactBlockChange(int a, object b, bool c)
+        public void OnContactBlockChange(int hr, object pContact, bool pBoolBlock)
         {
             if (this.m_OnContactBlockChangeDelegate != null)
             {
-                this.m_OnContactBlockChangeDelegate(a, b, c);
+                this.m_OnContactBlockChangeDelegate(hr, pContact, pBoolBlock);
             }
         }
 
-        public void OnContactPropertyChange(int a, object b, MCONTACTPROPERTY c, object d)
+        public void OnContactPropertyChange(int hr, object pContact, MCONTACTPROPERTY ePropType, object vPropVal)
         {
             if (this.m_OnContactPropertyChangeDelegate != null)
             {
-                this.m_OnContactPropertyChangeDelegate(a, b, c, d);
+                this.m_OnContactPropertyChangeDelegate(hr, pContact, ePropType, vPropVal);
             }
         }
 
-        public void OnContactStatusChange(object a, MISTATUS b)
+        public void OnContactStatusChange(object pMContact, MISTATUS mStatus)
         {
             if (this.m_OnContactStatusChangeDelegate != null)
             {
-                this.m_OnContactStatusChangeDelegate(a, b);
+                this.m_OnContactStatusChangeDelegate(pMContact, mStatus);
             }
         }
 
-        public void OnContactFriendlyNameChange(int a, object b, string c)
+        public void OnContactFriendlyNameChange(int hr, object pMContact, string bstrPrevFriendlyName)
         {
             if (this.m_OnContactFriendlyNameChangeDelegate != null)
             {
-                this.m_OnContactFriendlyNameChangeDelegate(a, b, c);
+                this.m_OnContactFriendlyNameChangeDelegate(hr, pMContact, bstrPrevFriendlyName);
             }
         }
 
-        public void OnMyPropertyChange(int a, MCONTACTPROPERTY b, object c)
+        public void OnMyPropertyChange(int hr, MCONTACTPROPERTY ePropType, object vPropVal)
         {
             if (this.m_OnMyPropertyChangeDelegate != null)
             {
-                this.m_OnMyPropertyChangeDelegate(a, b, c);
+                this.m_OnMyPropertyChangeDelegate(hr, ePropType, vPropVal);
             }
         }
 
-        public void OnMyPhoneChange(MPHONE_TYPE a, string b)
+        public void OnMyPhoneChange(MPHONE_TYPE PhoneType, string bstrNumber)
         {
             if (this.m_OnMyPhoneChangeDelegate != null)
             {
-                this.m_OnMyPhoneChangeDelegate(a, b);
+                this.m_OnMyPhoneChangeDelegate(PhoneType, bstrNumber);
             }
         }
 
-        public void OnMyStatusChange(int a, MISTATUS b)
+        public void OnMyStatusChange(int hr, MISTATUS mMyStatus)
         {
             if (this.m_OnMyStatusChangeDelegate != null)
             {
-                this.m_OnMyStatusChangeDelegate(a, b);
+                this.m_OnMyStatusChangeDelegate(hr, mMyStatus);
             }
         }
 
-        public void OnMyFriendlyNameChange(int a, string b)
+        public void OnMyFriendlyNameChange(int hr, string bstrPrevFriendlyName)
         {
             if (this.m_OnMyFriendlyNameChangeDelegate != null)
             {
-                this.m_OnMyFriendlyNameChangeDelegate(a, b);
+                this.m_OnMyFriendlyNameChangeDelegate(hr, bstrPrevFriendlyName);
             }
         }
 
-        public void OnContactListRemove(int a, object b)
+        public void OnContactListRemove(int hr, object pMContact)
         {
             if (this.m_OnContactListRemoveDelegate != null)
             {
-                this.m_OnContactListRemoveDelegate(a, b);
+                this.m_OnContactListRemoveDelegate(hr, pMContact);
             }
         }
 
-        public void OnContactListAdd(int a, object b)
+        public void OnContactListAdd(int hr, object pMContact)
         {
             if (this.m_OnContactListAddDelegate != null)
             {
-                this.m_OnContactListAddDelegate(a, b);
+                this.m_OnContactListAddDelegate(hr, pMContact);
             }
         }
 
@@ -144,11 +144,11 @@ namespace MessengerAPI
             }
         }
 
-        public void OnSignin(int a)
+        public void OnSignin(int hr)
         {
             if (this.m_OnSigninDelegate != null)
             {
-                this.m_OnSigninDelegate(a);
+                this.m_OnSigninDelegate(hr);
             }
         }
 
@@ -160,75 +160,75 @@ namespace MessengerAPI
             }
         }
 
-        public void OnIMWindowContactRemoved(object a, object b)
+        public void OnIMWindowContactRemoved(object pContact, object pIMWindow)
         {
             if (this.m_OnIMWindowContactRemovedDelegate != null)
             {
-                this.m_OnIMWindowContactRemovedDelegate(a, b);
+                this.m_OnIMWindowContactRemovedDelegate(pContact, pIMWindow);
             }
         }
 
-        public void OnIMWindowContactAdded(object a, object b)
+        public void OnIMWindowContactAdded(object pContact, object pIMWindow)
         {
             if (this.m_OnIMWindowContactAddedDelegate != null)
             {
-                this.m_OnIMWindowContactAddedDelegate(a, b);
+                this.m_OnIMWindowContactAddedDelegate(pContact, pIMWindow);
             }
         }
 
-        public void OnIMWindowDestroyed(object a)
+        public void OnIMWindowDestroyed(object pIMWindow)
         {
             if (this.m_OnIMWindowDestroyedDelegate != null)
             {
-                this.m_OnIMWindowDestroyedDelegate(a);
+                this.m_OnIMWindowDestroyedDelegate(pIMWindow);
             }
         }
 
-        public void OnIMWindowCreated(object a)
+        public void OnIMWindowCreated(object pIMWindow)
         {
             if (this.m_OnIMWindowCreatedDelegate != null)
             {
-                this.m_OnIMWindowCreatedDelegate(a);
+                this.m_OnIMWindowCreatedDelegate(pIMWindow);
             }
         }
 
-        public void OnContactRemovedFromGroup(int a, object b, object c)
+        public void OnContactRemovedFromGroup(int hr, object pMGroup, object pMContact)
         {
             if (this.m_OnContactRemovedFromGroupDelegate != null)
             {
-                this.m_OnContactRemovedFromGroupDelegate(a, b, c);
+                this.m_OnContactRemovedFromGroupDelegate(hr, pMGroup, pMContact);
             }
         }
 
-        public void OnContactAddedToGroup(int a, object b, object c)
+        public void OnContactAddedToGroup(int hr, object pMGroup, object pMContact)
         {
             if (this.m_OnContactAddedToGroupDelegate != null)
             {
-                this.m_OnContactAddedToGroupDelegate(a, b, c);
+                this.m_OnContactAddedToGroupDelegate(hr, pMGroup, pMContact);
             }
         }
 
-        public void OnGroupNameChanged(int a, object b)
+        public void OnGroupNameChanged(int hr, object pMGroup)
         {
             if (this.m_OnGroupNameChangedDelegate != null)
             {
-                this.m_OnGroupNameChangedDelegate(a, b);
+                this.m_OnGroupNameChangedDelegate(hr, pMGroup);
             }
         }
 
-        public void OnGroupRemoved(int a, object b)
+        public void OnGroupRemoved(int hr, object pMGroup)
         {
             if (this.m_OnGroupRemovedDelegate != null)
             {
-                this.m_OnGroupRemovedDelegate(a, b);
+                this.m_OnGroupRemovedDelegate(hr, pMGroup);
             }
         }
 
-        public void OnGroupAdded(int a, object b)
+        public void OnGroupAdded(int hr, object pMGroup)
         {
             if (this.m_OnGroupAddedDelegate != null)
             {
-                this.m_OnGroupAddedDelegate(a, b);
+                this.m_OnGroupAddedDelegate(hr, pMGroup);
             }
         }
 
