@@ -4,7 +4,7 @@ using System.Runtime.InteropServices;
 namespace MessengerAPI;
 
 [ComImport()]
-[TypeLibType((short)4160)]
+[TypeLibType(4160)]
 [Guid("D50C3286-0F89-48F8-B204-3604629DEE10")]
 public interface IMessenger2 : IMessenger
 {

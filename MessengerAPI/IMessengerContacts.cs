@@ -25,7 +25,7 @@ namespace MessengerAPI {
         [DispId(1793)]
         void Remove([In] [MarshalAs(UnmanagedType.IDispatch)] object pMContact);
         
-        [TypeLibFunc(1)]
+        [TypeLibFunc(TypeLibFuncFlags.FRestricted)]
         [return: MarshalAs(UnmanagedType.CustomMarshaler, MarshalType="System.Runtime.InteropServices.CustomMarshalers.EnumeratorToEnumVariantMarshaler, CustomMarshalers, Version=1.0.5000.0, Culture=neutral, PublicKeyToken=b03f5f7f11d50a3a")]
         [DispId(-4)]
         new IEnumerator GetEnumerator();

@@ -44,7 +44,7 @@ namespace MessengerAPI {
         MCONTACTPROP_EMAIL = 1
     }
 
-    [ComImport, TypeLibType(((short)(4160))), DefaultMember("Item"), Guid("2E50547B-A8AA-4F60-B57E-1F414711007B")]
+    [ComImport, TypeLibType(4160), DefaultMember("Item"), Guid("2E50547B-A8AA-4F60-B57E-1F414711007B")]
     public interface IMessengerServices : System.Collections.IEnumerable {
         [DispId(2176)]
         object PrimaryService {
@@ -60,12 +60,12 @@ namespace MessengerAPI {
         [MethodImplAttribute(MethodImplOptions .InternalCall), DispId(0)]
         [return: MarshalAs(UnmanagedType .IDispatch)]
         object Item([In] int Index);
-        [MethodImplAttribute(MethodImplOptions .InternalCall), TypeLibFunc(((short)(1))), DispId(-4)]
+        [MethodImplAttribute(MethodImplOptions .InternalCall), TypeLibFunc(TypeLibFuncFlags.FRestricted), DispId(-4)]
         [return: MarshalAs(UnmanagedType .CustomMarshaler, MarshalType = "System.Runtime.InteropServices.CustomMarshalers.EnumeratorToEnumVariantMarshaler, CustomMarshalers, Version=1.0.5000.0, Culture=neutral, PublicKeyToken=b03f5f7f11d50a3a")]
         new System.Collections.IEnumerator GetEnumerator();
     }
 
-    [ComImport, TypeLibType(((short)(4160))), Guid("2E50547C-A8AA-4F60-B57E-1F414711007B")]
+    [ComImport, TypeLibType(4160), Guid("2E50547C-A8AA-4F60-B57E-1F414711007B")]
     public interface IMessengerService {
         [DispId(2178)]
         string ServiceName {
@@ -108,7 +108,7 @@ namespace MessengerAPI {
         }
     }
 
-    [ComImport, TypeLibType(((short)(4160))), Guid("E1AF1028-B884-44CB-A535-1C3C11A3D1DB"), DefaultMember("Item")]
+    [ComImport, TypeLibType(4160), Guid("E1AF1028-B884-44CB-A535-1C3C11A3D1DB"), DefaultMember("Item")]
     public interface IMessengerGroups : System.Collections.IEnumerable {
         [MethodImplAttribute(MethodImplOptions .InternalCall), DispId(1665)]
         void Remove([In, MarshalAs(UnmanagedType .IDispatch)] object pGroup);
@@ -118,7 +118,7 @@ namespace MessengerAPI {
         [DispId(0), MethodImplAttribute(MethodImplOptions .InternalCall)]
         [return: MarshalAs(UnmanagedType .IDispatch)]
         object Item([In] int Index);
-        [MethodImplAttribute(MethodImplOptions .InternalCall), TypeLibFunc(((short)(1))), DispId(-4)]
+        [MethodImplAttribute(MethodImplOptions .InternalCall), TypeLibFunc(TypeLibFuncFlags.FRestricted), DispId(-4)]
         [return: MarshalAs(UnmanagedType .CustomMarshaler, MarshalType = "System.Runtime.InteropServices.CustomMarshalers.EnumeratorToEnumVariantMarshaler, CustomMarshalers, Version=1.0.5000.0, Culture=neutral, PublicKeyToken=b03f5f7f11d50a3a")]
         new System.Collections.IEnumerator GetEnumerator();
     }
@@ -144,7 +144,7 @@ namespace MessengerAPI {
         MUASORT_ONOFFLINE = 1
     }
 
-    [ComImport, Guid("D6B0E4C8-FAD6-4885-B271-0DC5A584ADF8"), TypeLibType(((short)(4160)))]
+    [ComImport, Guid("D6B0E4C8-FAD6-4885-B271-0DC5A584ADF8"), TypeLibType(4160)]
     public interface IMessengerWindow {
         [DispId(2053), MethodImplAttribute(MethodImplOptions .InternalCall)]
         void Close();

@@ -83,8 +83,8 @@ namespace MessengerAPI
     
     [ComImport()]
     [Guid("C9A6A6B6-9BC1-43A5-B06B-E58874EEBC96")]
-    [TypeLibType(((short)(4112)))]
-    [InterfaceType(((short)(2)))]
+    [TypeLibType(4112)]
+    [InterfaceType(ComInterfaceType.InterfaceIsIDispatch)]
     public interface DMessengerEvents
     {
         [DispId(1045)]
