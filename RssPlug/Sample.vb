@@ -35,7 +35,6 @@ Partial Public Class Sample
     Public Shared urlrss(5) As String
     Public Shared descriptionrss(5) As String
     Public Shared pubdaterss(5) As String
-    Public Shared infothread As New infothread_class()
     Public Shared rssreminding As Integer = 0
     Public Shared remindrss As String
     Public Shared remindurl As String = ""
@@ -318,15 +317,15 @@ Partial Public Class Sample
         Dim t As XmlElement
         For i = 0 To nb_threads - 1
             ' Slots with position -1 are skipped and not saved.
-            If infothread.position(i) <> -1 Then
+            If infothread_class.position(i) <> -1 Then
                 e = doc.CreateElement("rss")
-                e.SetAttribute("name", infothread.nom(i))
-                e.SetAttribute("url", infothread.url(i))
-                e.SetAttribute("delay", infothread.delai(i))
-                arr1 = infothread.historytitle(i).ToArray
-                arr2 = infothread.historydescription(i).ToArray
-                arr3 = infothread.historylink(i).ToArray
-                arr4 = infothread.historypubdate(i).ToArray
+                e.SetAttribute("name", infothread_class.nom(i))
+                e.SetAttribute("url", infothread_class.url(i))
+                e.SetAttribute("delay", infothread_class.delai(i))
+                arr1 = infothread_class.historytitle(i).ToArray
+                arr2 = infothread_class.historydescription(i).ToArray
+                arr3 = infothread_class.historylink(i).ToArray
+                arr4 = infothread_class.historypubdate(i).ToArray
                 For j = arr1.Length - 1 To 0 Step -1
                     n = doc.CreateElement("item")
                     t = doc.CreateElement("title")
@@ -351,8 +350,8 @@ Partial Public Class Sample
     End Function
 
     ''' <summary>
-    ''' Loads settings, fills the feed list on the form and registers each feed with infothread. A
-    ''' missing file is created empty and nothing is loaded.
+    ''' Loads settings, fills the feed list on the form and registers each feed with
+    ''' infothread_class. A missing file is created empty and nothing is loaded.
     ''' </summary>
     Function openXMLFile()
         Dim i As Integer
@@ -456,7 +455,7 @@ Partial Public Class Sample
                             configureform.ListView1.Items(configureform.ListView1.Items.Count - 1).SubItems.Add(temp_delay)
                             ' The row index of the new list view entry becomes the feed's
                             ' position.
-                            infothread.add_thread(temp_name, temp_url, temp_delay, configureform.ListView1.Items.Count - 1, histoTitle, histoHtml, histoLink, histoPubdate)
+                            infothread_class.add_thread(temp_name, temp_url, temp_delay, configureform.ListView1.Items.Count - 1, histoTitle, histoHtml, histoLink, histoPubdate)
                             ' The same lists are reused for the next feed, so they are emptied
                             ' here.
                             If histoTitle.Count > 0 Then histoTitle.Clear()
@@ -563,7 +562,7 @@ Partial Public Class Sample
             If sCommandArg = "" Then
                 MsgBox("Usage : /xrsshistory <name of the feed>")
             Else
-                Dim index As Integer = infothread.search_index(sCommandArg)
+                Dim index As Integer = infothread_class.search_index(sCommandArg)
                 If index = -1 Then
                     MsgBox(sCommandArg + " : invalid name")
                 Else
