@@ -182,8 +182,8 @@ Partial Public Class Sample
     ''' </summary>
     Public Shared Function rss_read(ByVal url As String, ByVal index As Integer)
         'Decalration des variables
-        Dim ff As Rss.RssFeed
-        Dim cc As Rss.RssChannel
+        Dim feed As Rss.RssFeed
+        Dim channel As Rss.RssChannel
         Dim ok As Integer
         Dim index_cmp As Integer
         Dim j As Integer
@@ -191,36 +191,36 @@ Partial Public Class Sample
         ' A feed that cannot be read, or has no item, has no news this pass: the watcher reads it
         ' again after its delay.
         Try
-            ff = Rss.RssFeed.Read(url)
-            cc = ff.Channels(0)
+            feed = Rss.RssFeed.Read(url)
+            channel = feed.Channels(0)
         Catch
             Return 0
         End Try
-        If cc.Items.Count = 0 Then Return 0
+        If channel.Items.Count = 0 Then Return 0
         ' The slot index_cmp, not the thread index, addresses lastrss, the display arrays and the
         ' history lists.
         index_cmp = infothread_class.get_position(index)
         ok = 0
         '----------VERIFICATION SI LE PREMIER FLUX EST LE DERNIER CONNU -----------------
         '-------------------------------------------------------------------------------
-        If cc.Items(0).Title <> lastrss(index_cmp) Then
+        If channel.Items(0).Title <> lastrss(index_cmp) Then
             ' A notice set earlier has not been displayed yet. index_to_show is overwritten below,
             ' so wait 15 s to give it time.
             If index_to_show > -1 Then
                 Thread.Sleep(15000)
             End If
             '--PARCOURS DU FLUX DU PLUS RECENT AU PLUS VIEUX LE TITRE COMPARE AU PREMIER DE L'HISTORIQUE--
-            j = cc.Items.Count - 1
+            j = channel.Items.Count - 1
             If infothread_class.historytitle(index_cmp).Count > 0 Then
                 While (j >= 0)
-                    If cc.Items(j).Title = infothread_class.historytitle(index_cmp)(0) Then
+                    If channel.Items(j).Title = infothread_class.historytitle(index_cmp)(0) Then
                         '--SI IL Y A EU AU MOINS UNE CORRESPONDANCE ON LIT A PARTIR DE CE POINT
                         j = j - 1
                         While (j >= 0)
-                            array_add(cc.Items(j).Title, infothread_class.historytitle(index_cmp))
-                            array_add(cc.Items(j).Link.ToString(), infothread_class.historylink(index_cmp))
-                            array_add(cc.Items(j).PubDate.ToString(), infothread_class.historypubdate(index_cmp))
-                            array_add(cc.Items(j).Description, infothread_class.historydescription(index_cmp))
+                            array_add(channel.Items(j).Title, infothread_class.historytitle(index_cmp))
+                            array_add(channel.Items(j).Link.ToString(), infothread_class.historylink(index_cmp))
+                            array_add(channel.Items(j).PubDate.ToString(), infothread_class.historypubdate(index_cmp))
+                            array_add(channel.Items(j).Description, infothread_class.historydescription(index_cmp))
                             j = j - 1
                         End While
                         ok = 1
@@ -229,21 +229,21 @@ Partial Public Class Sample
                     j = j - 1
                 End While
             End If
-            lastrss(index_cmp) = cc.Items(0).Title
+            lastrss(index_cmp) = channel.Items(0).Title
             '----VARIABLE PARTAGEES POUR SHOW_NOTIFICATION (popup)----
-            titlerss(index_cmp) = cc.Items(0).Title
-            urlrss(index_cmp) = cc.Items(0).Link.ToString()
-            descriptionrss(index_cmp) = cc.Items(0).Description
-            pubdaterss(index_cmp) = cc.Items(0).PubDate.ToString()
+            titlerss(index_cmp) = channel.Items(0).Title
+            urlrss(index_cmp) = channel.Items(0).Link.ToString()
+            descriptionrss(index_cmp) = channel.Items(0).Description
+            pubdaterss(index_cmp) = channel.Items(0).PubDate.ToString()
             namerss(index_cmp) = infothread_class.get_name(index)
             '----------------------------------------------
             If ok = 0 Then
-                m = Math.Min(cc.Items.Count - 1, 9)
+                m = Math.Min(channel.Items.Count - 1, 9)
                 While (m >= 0)
-                    array_add(cc.Items(m).Title, infothread_class.historytitle(index_cmp))
-                    array_add(cc.Items(m).Link.ToString(), infothread_class.historylink(index_cmp))
-                    array_add(cc.Items(m).PubDate.ToString(), infothread_class.historypubdate(index_cmp))
-                    array_add(cc.Items(m).Description, infothread_class.historydescription(index_cmp))
+                    array_add(channel.Items(m).Title, infothread_class.historytitle(index_cmp))
+                    array_add(channel.Items(m).Link.ToString(), infothread_class.historylink(index_cmp))
+                    array_add(channel.Items(m).PubDate.ToString(), infothread_class.historypubdate(index_cmp))
+                    array_add(channel.Items(m).Description, infothread_class.historydescription(index_cmp))
                     m = m - 1
                 End While
             End If
@@ -272,13 +272,13 @@ Partial Public Class Sample
         If LM Is Nothing Then    ' in case the MsgPlus key was not found
             Return ""
         End If
-        Dim val1 As String
-        val1 = LM.GetValue("PluginDir", "notexist")
+        Dim plugin_dir As String
+        plugin_dir = LM.GetValue("PluginDir", "notexist")
         LM.Close()
-        If (val1 = "notexist") Then
+        If (plugin_dir = "notexist") Then
             Return ""
         End If
-        Return val1
+        Return plugin_dir
     End Function
 
     ''' <summary>
@@ -298,16 +298,16 @@ Partial Public Class Sample
         writer.Formatting = Formatting.Indented
         Dim doc As XmlDocument
         doc = New XmlDocument
-        Dim n2 As XmlElement
+        Dim root As XmlElement
         Dim n As XmlElement
         Dim i, j As Integer
-        Dim arr1, arr2, arr3, arr4 As Array
+        Dim titles, descriptions, links, pubdates As Array
         '--------------------------------------------
-        n2 = doc.CreateElement("rssplug")
-        n2.SetAttribute("version", rssplug_version)
-        n2.SetAttribute("debug_enabled", debug_enabled)
-        n2.SetAttribute("check_for_update", check_enabled)
-        doc.AppendChild(n2)
+        root = doc.CreateElement("rssplug")
+        root.SetAttribute("version", rssplug_version)
+        root.SetAttribute("debug_enabled", debug_enabled)
+        root.SetAttribute("check_for_update", check_enabled)
+        doc.AppendChild(root)
         '-------------------------------------------------------- Write the Xml declaration
         Dim dec As XmlDeclaration = doc.CreateXmlDeclaration("1.0", "UTF-8", "yes")
         ' The declaration must precede the root element, so it is inserted before it.
@@ -322,27 +322,27 @@ Partial Public Class Sample
                 e.SetAttribute("name", infothread_class.nom(i))
                 e.SetAttribute("url", infothread_class.url(i))
                 e.SetAttribute("delay", infothread_class.delai(i))
-                arr1 = infothread_class.historytitle(i).ToArray
-                arr2 = infothread_class.historydescription(i).ToArray
-                arr3 = infothread_class.historylink(i).ToArray
-                arr4 = infothread_class.historypubdate(i).ToArray
-                For j = arr1.Length - 1 To 0 Step -1
+                titles = infothread_class.historytitle(i).ToArray
+                descriptions = infothread_class.historydescription(i).ToArray
+                links = infothread_class.historylink(i).ToArray
+                pubdates = infothread_class.historypubdate(i).ToArray
+                For j = titles.Length - 1 To 0 Step -1
                     n = doc.CreateElement("item")
                     t = doc.CreateElement("title")
-                    t.InnerText = arr1(j)
+                    t.InnerText = titles(j)
                     n.AppendChild(t)
                     t = doc.CreateElement("link")
-                    t.InnerText = arr3(j)
+                    t.InnerText = links(j)
                     n.AppendChild(t)
                     t = doc.CreateElement("pubDate")
-                    t.InnerText = arr4(j)
+                    t.InnerText = pubdates(j)
                     n.AppendChild(t)
                     t = doc.CreateElement("description")
-                    t.InnerText = arr2(j)
+                    t.InnerText = descriptions(j)
                     n.AppendChild(t)
                     e.AppendChild(n)
                 Next j
-                n2.AppendChild(e)
+                root.AppendChild(e)
             End If
         Next i
         doc.Save(writer)
@@ -566,7 +566,7 @@ Partial Public Class Sample
                 If index = -1 Then
                     MsgBox(sCommandArg + " : invalid name")
                 Else
-                    Dim notification As New Form3
+                    Dim historyform As New Form3
                     ' Form3's history fields are set through the class before reload is called on
                     ' the instance.
                     Form3.title = infothread_class.historytitle(index).ToArray
@@ -574,8 +574,8 @@ Partial Public Class Sample
                     Form3.pubdate = infothread_class.historypubdate(index).ToArray
                     Form3.description = infothread_class.historydescription(index).ToArray
                     Form3.destructive = True
-                    notification.reload()
-                    notification.Show()
+                    historyform.reload()
+                    historyform.Show()
                 End If
             End If
             Return True
