@@ -19,7 +19,7 @@ Public Class Form2
             Form1.oktoadd = True
             Me.Close()
         Else
-            MsgBox("Error, check that no information is missing and that delay is a numeric value bigger than 15", 16)
+            MsgBox("Error, check that no information is missing and that delay is a numeric value bigger than 15", MsgBoxStyle.Critical)
         End If
     End Sub
 

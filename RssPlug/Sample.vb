@@ -388,7 +388,7 @@ Partial Public Class Sample
             Exit Function
         Else
             ' A different version only warns, and loading continues.
-            If r.GetAttribute("version") <> "0.3" Then
+            If r.GetAttribute("version") <> rssplug_version Then
                 MsgBox("The configuration file has been created by a different version of rssplug. It's possible that some data will not be loaded.")
             End If
             ' check_for_update is optional and keeps its default when absent.
