@@ -25,11 +25,11 @@ Public Class Form3
         If ListBox1.SelectedIndex = -1 Then Exit Sub
         Label1.Text = pubdate(ListBox1.SelectedIndex)
         TextBox1.Text = description(ListBox1.SelectedIndex)
-        Dim a As String
-        a = link(ListBox1.SelectedIndex)
+        Dim address As String
+        address = link(ListBox1.SelectedIndex)
         LinkLabel1.Text = link(ListBox1.SelectedIndex)
         LinkLabel1.Links.Clear()
-        LinkLabel1.Links.Add(0, a.Length, a)
+        LinkLabel1.Links.Add(0, address.Length, address)
 
     End Sub
 
@@ -54,23 +54,23 @@ Public Class Form3
 
     Private Sub LinkLabel1_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkLabel1.LinkClicked
 
-        Dim a As String
+        Dim address As String
 
-        a = e.Link.LinkData
+        address = e.Link.LinkData
 
-        If a <> Nothing AndAlso (a.StartsWith("www") Or a.StartsWith("http://") Or a.StartsWith("https://")) Then
+        If address <> Nothing AndAlso (address.StartsWith("www") Or address.StartsWith("http://") Or address.StartsWith("https://")) Then
 
-            Process.Start(a)
+            Process.Start(address)
 
         Else
 
-            Dim b As MsgBoxResult
+            Dim answer As MsgBoxResult
 
-            b = MsgBox("This link isn't recognized as an internet link. It is possible that it launch a harmful process. Are you sure you want to continue ?", MsgBoxStyle.YesNo Or MsgBoxStyle.Critical)
+            answer = MsgBox("This link isn't recognized as an internet link. It is possible that it launch a harmful process. Are you sure you want to continue ?", MsgBoxStyle.YesNo Or MsgBoxStyle.Critical)
 
-            If b = MsgBoxResult.Yes Then
+            If answer = MsgBoxResult.Yes Then
 
-                Process.Start(a)
+                Process.Start(address)
 
             End If
         End If
