@@ -24,7 +24,7 @@ Partial Public Class Sample
     Public Shared rssplug_version As String = "0.3"
     Public Shared configure_filename As String = "rssplug_configuration.xml"
     Public Shared configure_path As String
-    Public Shared nPlublicVersion As Integer     ' published in InitializeEx
+    Public Shared nPlusVersion As Integer     ' published in InitializeEx
     Public Shared sCurrentUser As String      ' published in InitializeEx
     ''' <summary>
     ''' Arrays declared with bound 5 hold six slots, 0 to 5, indexed by a feed's position.
@@ -356,7 +356,7 @@ Partial Public Class Sample
     Function openXMLFile()
         Dim i As Integer
         Dim el As XmlNode
-        Dim lastDepth, currentDept As Integer
+        Dim lastDepth, currentDepth As Integer
         Dim filename As String
         Dim doc As XmlDocument
         Dim node_item As XmlNodeList
@@ -402,7 +402,7 @@ Partial Public Class Sample
         Dim temp_link As String
         Dim temp_description As String
         Dim temp_pubdate As String
-        currentDept = 0
+        currentDepth = 0
         j = 0
         For i = 0 To doc.ChildNodes.Count - 1
             If doc.ChildNodes.Item(i).Name = "rssplug" Then
@@ -487,7 +487,7 @@ Partial Public Class Sample
     Public Function Initialize(ByVal nVersion As Integer, ByVal sUserEmail As String, ByVal oMessenger As MessengerClass) As Boolean
         Dim BaseActionsKey As RegistryKey
         '-------------------------------------------------------
-        nPlublicVersion = nVersion                                    'Version de MsgPlus!
+        nPlusVersion = nVersion                                       'Version de MsgPlus!
         sCurrentUser = sUserEmail                                     'Utilisateur de MsgPlus
         Sample.oMessenger = oMessenger
         nLastSigninTime = TimeOfDay
